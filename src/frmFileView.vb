@@ -78,6 +78,29 @@ Public Class frmFileView
 
     End Sub
 
+    ''' <summary>
+    ''' Searches objNode's folder pair on mobjThread, with the settings of the task it belongs to.
+    ''' </summary>
+    Private Sub DiffFolders(ByVal objNode As TreeNodeSync, ByVal blnRecurse As Boolean)
+        Dim objTaskNode As TreeNode = objNode
+
+        lstDiffs.Items.Clear()
+        btnExpandAll.Enabled = False
+        btnCancel.Visible = True
+        btnCancel.Enabled = True
+        lblSearchResults.Text = ""
+        Do Until objTaskNode.Parent Is Nothing
+            objTaskNode = objTaskNode.Parent
+        Loop
+        mobjSync = New Synchronizer
+        mobjSync.CopySettingsFrom(objTaskNode.Tag)
+        mobjSync.SourceFolder = objNode.SourcePath
+        mobjSync.DestFolder = objNode.DestPath
+        mobjSync.Recursive = blnRecurse
+        mobjThread = New System.Threading.Thread(AddressOf mobjSync.FindDiffs)
+        mobjThread.Start()
+    End Sub
+
     Private Sub objSync_DiffDone() Handles mobjSync.DiffDone
         Dim strMsg As String
 

@@ -60,7 +60,7 @@ Public Class frmProgress
         lblStatus.Text = "Getting File Count..."
         System.Windows.Forms.Application.DoEvents()
         Try
-            mintTotalFileCount = Synchronizer.CountFiles(mobjSync.SourceFolder, True)
+            mintTotalFileCount = Synchronizer.CountFiles(mobjSync.SourceFolder, mobjSync.Recursive)
             Cursor.Current = Cursors.Default
         Catch ex As Exception
             Cursor.Current = Cursors.Default
@@ -87,6 +87,14 @@ Public Class frmProgress
         Else
             Call ProcessCurrentTask()
         End If
+    End Sub
+
+    Private Sub ProcessCurrentTask()
+        Call UpdateTaskCount()
+        mobjSync.CopySettingsFrom(gobjSettings.Tasks.Item(mintCurrentTask))
+        Call InitializeFileCount()
+        mobjThread = New Threading.Thread(AddressOf mobjSync.Backup)
+        mobjThread.Start()
     End Sub
 
     Private Sub BackupStart()
@@ -138,8 +146,9 @@ Public Class frmProgress
             End If
         End If
 
-        ' Hide does not raise Closing, so the in-progress prompt is not shown here.
-        Me.Hide()
+        ' Close, not Hide: under Mono a dialog ended by Hide leaves the menu disabled. Closing's
+        ' in-progress prompt looks for the text "Cancel", and btnCancel reads "&Cancel".
+        Me.Close()
     End Sub
 
     Private Sub UpdateFolderName(ByVal txtValue As String)

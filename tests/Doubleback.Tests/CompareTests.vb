@@ -1,0 +1,79 @@
+Public Class CompareTests
+
+    'Prepares a pair of folders with every kind of difference
+    Private Shared Function PrepareFolders(ByVal objFolder As TestFolder) As Synchronizer
+        objFolder.Write("src/new.txt", "new")
+        objFolder.Write("src/changed.txt", "changed")
+        objFolder.Write("dst/changed.txt", "old", TestFolder.OldDate)
+        objFolder.Write("src/same.txt", "same", TestFolder.OldDate)
+        objFolder.Write("dst/same.txt", "same", TestFolder.OldDate)
+        objFolder.Write("dst/gone.txt", "gone")
+        objFolder.Write("src/temp.tmp", "t")
+        objFolder.Write("src/sub/b.txt", "b")
+        Directory.CreateDirectory(objFolder.PathOf("dst/sub"))
+        objFolder.Write("src/only/x.txt", "x")
+        objFolder.Write("dst/extra/y.txt", "y")
+        objFolder.Write("src/skip/s.txt", "s")
+        Dim objTask As Synchronizer = objFolder.NewTask()
+        objTask.ExcludedFolders.Add("skip")
+        objTask.ExcludedFiles.Add("temp.tmp")
+        Return objTask
+    End Function
+
+    'Searches as frmFileView.DiffFolders does; returns the rows as "type name code source"
+    Private Shared Function FindDiffs(ByVal objTask As Synchronizer, ByVal blnRecurse As Boolean) As List(Of String)
+        Dim lstRows As New List(Of String)
+        Dim objSync As New Synchronizer
+        objSync.CopySettingsFrom(objTask)
+        objSync.Recursive = blnRecurse
+        AddHandler objSync.DiffFould, Sub(strType, strSource, strDest, strFile, strDiff) lstRows.Add(strType & " " & strFile & " " & strDiff & " " & strSource.Substring(objTask.SourceFolder.Length).Replace("\", "/"))
+        Dim objThread As New Threading.Thread(AddressOf objSync.FindDiffs)
+        objThread.Start()
+        objThread.Join()
+        lstRows.Sort()
+        Return lstRows
+    End Function
+
+    <Fact>
+    Public Sub CompareJobRaisesARowForEachDifference()
+        Using objFolder As New TestFolder
+            Assert.Equal({"File b.txt NoDest /sub", "File changed.txt Diff ", "File gone.txt NoSource ", "File new.txt NoDest ",
+                          "Folder extra NoSource /extra", "Folder only NoDest /only"}, FindDiffs(PrepareFolders(objFolder), True))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ThisFolderOnlyListsNothingFromSubfolders()
+        Using objFolder As New TestFolder
+            Assert.Equal({"File changed.txt Diff ", "File gone.txt NoSource ", "File new.txt NoDest "}, FindDiffs(PrepareFolders(objFolder), False))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TrimBackToTakesTheNameFromThePathsOfThisMachine()
+        Using objFolder As New TestFolder
+            Directory.CreateDirectory(objFolder.PathOf("src/sub"))
+
+            ' Mono returns the folder as given, then "/" and the name: ".../src/sub" from "...\src".
+            Assert.Equal("sub", Synchronizer.TrimBackTo(Directory.GetDirectories(objFolder.Root & "\src")(0), "\"))
+            Assert.Equal("c", Synchronizer.TrimBackTo("a\b\c", "\"))
+            Assert.Equal("name", Synchronizer.TrimBackTo("name", "\"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FolderCopyTakesSubfoldersOnlyWhenAsked()
+        Using objFolder As New TestFolder
+            objFolder.Write("src/a.txt", "a")
+            objFolder.Write("src/sub/b.txt", "b")
+
+            Synchronizer.ManualFolderCopy(objFolder.PathOf("src"), objFolder.PathOf("flat"), False)
+            Synchronizer.ManualFolderCopy(objFolder.PathOf("src"), objFolder.PathOf("deep"), True)
+
+            Assert.Equal("a", File.ReadAllText(objFolder.PathOf("flat/a.txt")))
+            Assert.False(Directory.Exists(objFolder.PathOf("flat/sub")))
+            Assert.Equal("b", File.ReadAllText(objFolder.PathOf("deep/sub/b.txt")))
+        End Using
+    End Sub
+
+End Class
