@@ -28,6 +28,8 @@ Public Class Synchronizer
     Public Event DiffDone()
 
     Private mblnCancel As Boolean = False
+    'The events are raised on the thread that created this object, through its context
+    Private ReadOnly mobjContext As Threading.SynchronizationContext = Threading.SynchronizationContext.Current
     Private mintFilesAnalyzed As Integer
     Private mintFilesCopied As Integer
     Private mintErrors As Integer
@@ -55,14 +57,14 @@ Public Class Synchronizer
         mintFilesCopied = 0
         mintErrors = 0
         Call BackupFolder(SourceFolder, DestFolder)
-        RaiseEvent ThreadDone(mintFilesAnalyzed, mintFilesCopied, mintErrors)
+        Call Raise(Sub() RaiseEvent ThreadDone(mintFilesAnalyzed, mintFilesCopied, mintErrors))
     End Sub
 
     Private Sub BackupFolder(ByVal strSource As String, ByVal strDest As String)
         Dim strItem As String
         Dim strName As String
 
-        RaiseEvent NextFolder(strSource, mintFilesAnalyzed)
+        Call Raise(Sub() RaiseEvent NextFolder(strSource, mintFilesAnalyzed))
         Try
             ' An error here ends this folder only; one on a file ends that file only.
             Dim strFiles() As String = IO.Directory.GetFiles(strSource)
@@ -93,7 +95,7 @@ Public Class Synchronizer
         Dim strDestFile As String = strDest & "\" & strName
         Try
             If (Not IO.File.Exists(strDestFile)) OrElse FilesDiffer(strSourceFile, strDestFile) Then
-                RaiseEvent CopyFile(strSource, strName)
+                Call Raise(Sub() RaiseEvent CopyFile(strSource, strName))
                 Call ManualFileCopy(strSourceFile, strDestFile)
                 mintFilesCopied += 1
                 Call WriteHistory("Copied " & strSourceFile & " to " & strDestFile)
@@ -118,7 +120,7 @@ Public Class Synchronizer
             blnFolder = IO.Directory.Exists(strItem)
             If (Recursive OrElse Not blnFolder) AndAlso Not (IO.File.Exists(strSource & "\" & strName) OrElse IO.Directory.Exists(strSource & "\" & strName)) Then
                 Try
-                    RaiseEvent DeleteFile(strDest, strName)
+                    Call Raise(Sub() RaiseEvent DeleteFile(strDest, strName))
                     If blnFolder Then IO.Directory.Delete(strItem, True) Else IO.File.Delete(strItem)
                     Call WriteHistory("Deleted " & strItem)
                 Catch ex As Exception
@@ -134,7 +136,7 @@ Public Class Synchronizer
         Catch ex As Exception
             Call LogError(SourceFolder, ex.Message)
         End Try
-        RaiseEvent DiffDone()
+        Call Raise(Sub() RaiseEvent DiffDone())
     End Sub
 
     Private Sub DiffFolder(ByVal strSource As String, ByVal strDest As String)
@@ -147,15 +149,15 @@ Public Class Synchronizer
             strName = TrimBackTo(strItem, "\")
             If IsExcluded(ExcludedFiles, strSource, strName) Then Continue For
             If Not IO.File.Exists(strDest & "\" & strName) Then
-                RaiseEvent DiffFould("File", strSource, strDest, strName, "NoDest")
+                Call Raise(Sub() RaiseEvent DiffFould("File", strSource, strDest, strName, "NoDest"))
             ElseIf FilesDiffer(strSource & "\" & strName, strDest & "\" & strName) Then
-                RaiseEvent DiffFould("File", strSource, strDest, strName, "Diff")
+                Call Raise(Sub() RaiseEvent DiffFould("File", strSource, strDest, strName, "Diff"))
             End If
         Next
         If blnDestExists Then
             For Each strItem In IO.Directory.GetFiles(strDest)
                 strName = TrimBackTo(strItem, "\")
-                If Not (IO.File.Exists(strSource & "\" & strName) OrElse IsExcluded(ExcludedFiles, strSource, strName)) Then RaiseEvent DiffFould("File", strSource, strDest, strName, "NoSource")
+                If Not (IO.File.Exists(strSource & "\" & strName) OrElse IsExcluded(ExcludedFiles, strSource, strName)) Then Call Raise(Sub() RaiseEvent DiffFould("File", strSource, strDest, strName, "NoSource"))
             Next
         End If
         If Not Recursive Then Exit Sub
@@ -167,13 +169,13 @@ Public Class Synchronizer
             If IO.Directory.Exists(strDest & "\" & strName) Then
                 Call DiffFolder(strSource & "\" & strName, strDest & "\" & strName)
             Else
-                RaiseEvent DiffFould("Folder", strSource & "\" & strName, strDest & "\" & strName, strName, "NoDest")
+                Call Raise(Sub() RaiseEvent DiffFould("Folder", strSource & "\" & strName, strDest & "\" & strName, strName, "NoDest"))
             End If
         Next
         If blnDestExists Then
             For Each strItem In IO.Directory.GetDirectories(strDest)
                 strName = TrimBackTo(strItem, "\")
-                If Not (IO.Directory.Exists(strSource & "\" & strName) OrElse IsExcluded(ExcludedFolders, strSource, strName)) Then RaiseEvent DiffFould("Folder", strSource & "\" & strName, strDest & "\" & strName, strName, "NoSource")
+                If Not (IO.Directory.Exists(strSource & "\" & strName) OrElse IsExcluded(ExcludedFolders, strSource, strName)) Then Call Raise(Sub() RaiseEvent DiffFould("Folder", strSource & "\" & strName, strDest & "\" & strName, strName, "NoSource"))
             Next
         End If
     End Sub
@@ -209,6 +211,14 @@ Public Class Synchronizer
         Next
         Return False
     End Function
+
+    Private Sub Raise(ByVal objRaise As Action)
+        If mobjContext Is Nothing Then
+            objRaise()
+        Else
+            mobjContext.Send(Sub(objState) objRaise(), Nothing)
+        End If
+    End Sub
 
     Private Sub LogError(ByVal strItem As String, ByVal strMessage As String)
         mintErrors += 1

@@ -146,8 +146,8 @@ Public Class frmProgress
             End If
         End If
 
-        ' Close, not Hide: under Mono a dialog ended by Hide leaves the menu disabled. Closing's
-        ' in-progress prompt looks for the text "Cancel", and btnCancel reads "&Cancel".
+        ' Close, not Hide: under Mono a dialog ended by Hide leaves the menu disabled. btnCancel is
+        ' disabled above, so Closing does not ask about a backup in progress.
         Me.Close()
     End Sub
 
@@ -199,9 +199,9 @@ Public Class frmProgress
     End Sub
 
     Private Sub frmProgress_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-        If btnCancel.Text = "Cancel" Then
+        If btnCancel.Enabled Then
             If MessageBox.Show(Me, "There is a backup in progress, would you like to cancel the backup?", My.Application.Info.Title, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                If btnCancel.Text = "Cancel" Then
+                If btnCancel.Enabled Then
                     btnCancel.PerformClick()
                 End If
             End If

@@ -58,6 +58,32 @@ Public Class BackupTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub BackupRaisesItsEventsOnTheThreadThatCreatedTheSynchronizer()
+        Using objFolder As New TestFolder
+            objFolder.Write("src/a.txt", "a")
+            Dim objFormThread As Threading.Thread = Nothing
+            Dim objHandlerThread As Threading.Thread = Nothing
+            ' As frmProgress does: the Synchronizer is created on a thread that owns a form.
+            FormThread.Run(
+                Sub()
+                    Using objForm As New System.Windows.Forms.Form
+                        Dim objHandle As IntPtr = objForm.Handle
+                        objFormThread = Threading.Thread.CurrentThread
+                        Dim objSync As Synchronizer = objFolder.NewTask()
+                        Dim blnDone As Boolean = False
+                        AddHandler objSync.CopyFile, Sub(strFolder, strFile) objHandlerThread = Threading.Thread.CurrentThread
+                        AddHandler objSync.ThreadDone, Sub(intFiles, intCopied, intErrors) blnDone = True
+                        Call New Threading.Thread(AddressOf objSync.Backup).Start()
+                        Do Until blnDone
+                            System.Windows.Forms.Application.DoEvents()
+                        Loop
+                    End Using
+                End Sub)
+            Assert.Same(objFormThread, objHandlerThread)
+        End Using
+    End Sub
+
     ' near: same text, dates 1 second apart (within the threshold); far: same text, 10 seconds
     ' apart; content: other text, same date.
     <Theory>

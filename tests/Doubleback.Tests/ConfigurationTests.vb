@@ -6,18 +6,21 @@ Public Class ConfigurationTests
             gstrConfigFile = objFolder.PathOf("config.xml")
             gobjSettings = New Settings
 
-            Using objForm As New frmTaskList
-                objForm.Show()
-                objForm.btnAdd.PerformClick()
-                objForm.txtTaskName.Text = "Photos"
-                objForm.txtSourceFolder.Text = "/photos"
-                objForm.txtDestFolder.Text = "/backup"
-                objForm.chkRecursive.Checked = True
-                objForm.cboDiffType.SelectedIndex = Enums.DifferenceType.CRCCheck
-                objForm.txtExcludedFiles.Text = "a.tmp" & vbCrLf & vbCrLf & "b.tmp"
-                objForm.txtErrorFile.Text = "/errors.log"
-                objForm.btnSave.PerformClick()
-            End Using
+            FormThread.Run(
+                Sub()
+                    Using objForm As New frmTaskList
+                        objForm.Show()
+                        objForm.btnAdd.PerformClick()
+                        objForm.txtTaskName.Text = "Photos"
+                        objForm.txtSourceFolder.Text = "/photos"
+                        objForm.txtDestFolder.Text = "/backup"
+                        objForm.chkRecursive.Checked = True
+                        objForm.cboDiffType.SelectedIndex = Enums.DifferenceType.CRCCheck
+                        objForm.txtExcludedFiles.Text = "a.tmp" & vbCrLf & vbCrLf & "b.tmp"
+                        objForm.txtErrorFile.Text = "/errors.log"
+                        objForm.btnSave.PerformClick()
+                    End Using
+                End Sub)
 
             Dim objRead As New Settings
             objRead.LoadFromXml(gstrConfigFile)
@@ -41,12 +44,15 @@ Public Class ConfigurationTests
             gobjSettings.SaveToXml(gstrConfigFile)
             Dim strSaved As String = File.ReadAllText(gstrConfigFile)
 
-            Using objForm As New frmTaskList
-                objForm.Show()
-                objForm.txtTaskName.Text = "Renamed"
-                objForm.btnAdd.PerformClick()
-                objForm.btnClose.PerformClick()
-            End Using
+            FormThread.Run(
+                Sub()
+                    Using objForm As New frmTaskList
+                        objForm.Show()
+                        objForm.txtTaskName.Text = "Renamed"
+                        objForm.btnAdd.PerformClick()
+                        objForm.btnClose.PerformClick()
+                    End Using
+                End Sub)
 
             Assert.Equal(strSaved, File.ReadAllText(gstrConfigFile))
             Assert.Equal("Task", Assert.Single(gobjSettings.Tasks).Title)
