@@ -28,16 +28,16 @@ Public Class frmFileView
                 objNode.ImageIndex = 0
                 objNode.SelectedImageIndex = 1
                 ' A placeholder child makes the task expandable before its subfolders are read.
-                ' GetDirectories throws if the source folder is missing, which ends the whole load
-                ' in the Catch below.
-                If (objTask.Recursive) AndAlso (IO.Directory.GetDirectories(objNode.SourcePath).Length > 0) Then
+                ' A missing or unreachable source folder leaves the task listed with nothing to
+                ' expand.
+                If (objTask.Recursive) AndAlso IO.Directory.Exists(objNode.SourcePath) AndAlso (IO.Directory.GetDirectories(objNode.SourcePath).Length > 0) Then
                     objNode.Nodes.Add("Dumby")
                 End If
                 treeFolders.Nodes.Add(objNode)
             Next
         Catch ex As Exception
             MessageBox.Show(Me, "There was an error attempting to load the task list (): " & ex.Message, "Error Loading File", MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error)
-            ' A failure on any task stops adding the remaining tasks and hides the window.
+            ' Any other failure stops adding the remaining tasks and hides the window.
             Me.Hide()
         End Try
 

@@ -84,6 +84,51 @@ Public Class BackupTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ClosingARunningBackupAsksAndCancelsIt()
+        Using objFolder As New TestFolder
+            ' Copying a named pipe waits for a writer, so the first task is still running when the
+            ' window is closed.
+            Dim strPipe As String = objFolder.PathOf("src/pipe")
+            Directory.CreateDirectory(objFolder.PathOf("src"))
+            Process.Start("mkfifo", strPipe).WaitForExit()
+            gobjSettings = New Settings
+            gobjSettings.Tasks.Add(objFolder.NewTask())
+            gobjSettings.Tasks.Add(objFolder.NewTask())
+            Dim lstTitles As New List(Of String)
+            Dim strTask As String = Nothing
+
+            FormThread.Run(
+                Sub()
+                    Using objForm As New frmProgress, objAnswer As IDisposable = FormThread.AnswerMessageBoxes(lstTitles, "Yes")
+                        objForm.Show()
+                        ' No window manager activates it here, so the test raises Activated, which starts the backup.
+                        objForm.GetType.GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(objForm, {EventArgs.Empty})
+                        Try
+                            Do Until objForm.lblStatus.Text.StartsWith("Copying File")
+                                System.Windows.Forms.Application.DoEvents()
+                            Loop
+                            objForm.Close()
+                            Assert.False(objForm.IsDisposed)
+                        Finally
+                            ' A writer in the background: it waits for the copy, if the copy never started.
+                            Dim objWriter As New Threading.Thread(Sub() File.WriteAllText(strPipe, "")) With {.IsBackground = True}
+                            objWriter.Start()
+                        End Try
+                        Do Until objForm.IsDisposed
+                            System.Windows.Forms.Application.DoEvents()
+                            strTask = objForm.lblTask.Text
+                        Loop
+                        Assert.Equal("Backup Cancelled", objForm.lblStatus.Text)
+                    End Using
+                End Sub)
+
+            ' The question, then the summary; the second task never ran.
+            Assert.Equal(2, lstTitles.Count)
+            Assert.Equal("(Task 1 of 2)", strTask)
+        End Using
+    End Sub
+
     ' near: same text, dates 1 second apart (within the threshold); far: same text, 10 seconds
     ' apart; content: other text, same date.
     <Theory>

@@ -43,6 +43,39 @@ Public Class CompareTests
     End Sub
 
     <Fact>
+    Public Sub CompareScreenListsEveryTaskAndFindsTheDiffsOfOne()
+        Using objFolder As New TestFolder
+            Dim objMissing As Synchronizer = objFolder.NewTask()
+            objMissing.SourceFolder = objFolder.PathOf("missing")
+            objMissing.Recursive = True
+            gobjSettings = New Settings
+            gobjSettings.Tasks.Add(objMissing)
+            gobjSettings.Tasks.Add(PrepareFolders(objFolder))
+            gobjSettings.Tasks(1).Recursive = True
+            Dim lstTitles As New List(Of String)
+
+            FormThread.Run(
+                Sub()
+                    Using objForm As New frmFileView, objAnswer As IDisposable = FormThread.AnswerMessageBoxes(lstTitles)
+                        objForm.Show()
+                        ' A task whose source folder is missing is listed, and so are the tasks after it.
+                        Assert.Equal({"Task", "Task"}, objForm.treeFolders.Nodes.Cast(Of System.Windows.Forms.TreeNode).Select(Function(objNode) objNode.Text))
+                        Assert.Equal(0, objForm.treeFolders.Nodes(0).Nodes.Count)
+                        objForm.treeFolders.SelectedNode = objForm.treeFolders.Nodes(1)
+                        objForm.btnExpandAll.PerformClick()
+                        Do Until objForm.btnExpandAll.Enabled
+                            System.Windows.Forms.Application.DoEvents()
+                        Loop
+                        Assert.Equal(6, objForm.lstDiffs.Items.Count)
+                        Assert.Equal("6 differences found!", objForm.lblSearchResults.Text)
+                    End Using
+                End Sub)
+
+            Assert.Equal({"Find Complete"}, lstTitles)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ThisFolderOnlyListsNothingFromSubfolders()
         Using objFolder As New TestFolder
             Assert.Equal({"File changed.txt Diff ", "File gone.txt NoSource ", "File new.txt NoDest "}, FindDiffs(PrepareFolders(objFolder), False))
