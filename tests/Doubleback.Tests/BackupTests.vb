@@ -96,7 +96,6 @@ Public Class BackupTests
             gobjSettings.Tasks.Add(objFolder.NewTask())
             gobjSettings.Tasks.Add(objFolder.NewTask())
             Dim lstTitles As New List(Of String)
-            Dim strTask As String = Nothing
 
             FormThread.Run(
                 Sub()
@@ -117,15 +116,15 @@ Public Class BackupTests
                         End Try
                         Do Until objForm.IsDisposed
                             System.Windows.Forms.Application.DoEvents()
-                            strTask = objForm.lblTask.Text
                         Loop
+                        ' The second task never ran.
+                        Assert.Equal("(Task 1 of 2)", objForm.lblTask.Text)
                         Assert.Equal("Backup Cancelled", objForm.lblStatus.Text)
                     End Using
                 End Sub)
 
-            ' The question, then the summary; the second task never ran.
+            ' The question, then the summary.
             Assert.Equal(2, lstTitles.Count)
-            Assert.Equal("(Task 1 of 2)", strTask)
         End Using
     End Sub
 
