@@ -472,6 +472,14 @@ Public Class frmFileView
         End Try
     End Sub
 
+    Private Sub frmFileView_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        ' A search still running is cancelled, and its events no longer reach the closed window.
+        If Not mobjSync Is Nothing Then
+            mobjSync.Cancel()
+        End If
+        mobjSync = Nothing
+    End Sub
+
     Private Sub ctrlMenuFindDiffNoRecurse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctrlMenuFindDiffNoRecurse.Click
         Dim objNode As TreeNodeSync
         ' Same guard as Find Diffs. False limits the search to the selected folder itself.

@@ -50,9 +50,9 @@ Public Class frmProgress
 
     Private Sub UpdateFileCount(ByVal intFileCount As Int32)
         lblFile.Text = "(File " & intFileCount.ToString & " of " & mintTotalFileCount.ToString & ")"
-        ' ProgressBar.Value throws ArgumentOutOfRangeException outside 0..Maximum, so intFileCount
-        ' must not exceed the Maximum set in InitializeFileCount.
-        ctrlFileProgress.Value = intFileCount
+        ' ProgressBar.Value throws ArgumentOutOfRangeException above Maximum. The count can pass the
+        ' total when InitializeFileCount failed or files were added during the run.
+        ctrlFileProgress.Value = Math.Min(intFileCount, ctrlFileProgress.Maximum)
         System.Windows.Forms.Application.DoEvents()
     End Sub
     Private Sub InitializeFileCount()

@@ -84,6 +84,48 @@ Public Class BackupTests
         End Using
     End Sub
 
+    Private Shared Sub ShowAndStart(ByVal objForm As frmProgress)
+        objForm.Show()
+        ' No window manager activates it here, so the test raises Activated, which starts the backup.
+        objForm.GetType.GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(objForm, {EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub FilesAddedDuringABackupDoNotStopTheRestOfIt()
+        Using objFolder As New TestFolder
+            ' The run counts two files, the pipe and f.txt, and two more come while the pipe is copied.
+            Dim strPipe As String = objFolder.PathOf("src/pipe")
+            objFolder.Write("src/sub/deeper/f.txt", "f")
+            Process.Start("mkfifo", strPipe).WaitForExit()
+            gobjSettings = New Settings
+            Dim objTask As Synchronizer = objFolder.NewTask()
+            objTask.Recursive = True
+            gobjSettings.Tasks.Add(objTask)
+            Dim lstTitles As New List(Of String)
+
+            FormThread.Run(
+                Sub()
+                    Using objForm As New frmProgress, objAnswer As IDisposable = FormThread.AnswerMessageBoxes(lstTitles)
+                        Call ShowAndStart(objForm)
+                        Do Until objForm.lblStatus.Text.StartsWith("Copying File")
+                            System.Windows.Forms.Application.DoEvents()
+                        Loop
+                        objFolder.Write("src/sub/added1.txt", "1")
+                        objFolder.Write("src/sub/added2.txt", "2")
+                        Dim objWriter As New Threading.Thread(Sub() File.WriteAllText(strPipe, "")) With {.IsBackground = True}
+                        objWriter.Start()
+                        Do Until objForm.IsDisposed
+                            System.Windows.Forms.Application.DoEvents()
+                        Loop
+                    End Using
+                End Sub)
+
+            Assert.True(File.Exists(objFolder.PathOf("dst/sub/deeper/f.txt")))
+            ' The summary, and no offer of the error log.
+            Assert.Equal(1, lstTitles.Count)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub ClosingARunningBackupAsksAndCancelsIt()
         Using objFolder As New TestFolder
@@ -100,9 +142,7 @@ Public Class BackupTests
             FormThread.Run(
                 Sub()
                     Using objForm As New frmProgress, objAnswer As IDisposable = FormThread.AnswerMessageBoxes(lstTitles, "Yes")
-                        objForm.Show()
-                        ' No window manager activates it here, so the test raises Activated, which starts the backup.
-                        objForm.GetType.GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(objForm, {EventArgs.Empty})
+                        Call ShowAndStart(objForm)
                         Try
                             Do Until objForm.lblStatus.Text.StartsWith("Copying File")
                                 System.Windows.Forms.Application.DoEvents()

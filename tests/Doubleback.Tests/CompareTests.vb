@@ -76,6 +76,37 @@ Public Class CompareTests
     End Sub
 
     <Fact>
+    Public Sub ClosingTheCompareScreenDuringASearchEndsTheSearchQuietly()
+        Using objFolder As New TestFolder
+            gobjSettings = New Settings
+            gobjSettings.Tasks.Add(PrepareFolders(objFolder))
+            Dim lstTitles As New List(Of String)
+
+            FormThread.Run(
+                Sub()
+                    Using objAnswer As IDisposable = FormThread.AnswerMessageBoxes(lstTitles)
+                        ' As the menu does, the window is closed and disposed while the search runs.
+                        Dim objForm As New frmFileView
+                        objForm.Show()
+                        objForm.treeFolders.SelectedNode = objForm.treeFolders.Nodes(0)
+                        objForm.btnExpandAll.PerformClick()
+                        Dim objThread As Threading.Thread = objForm.GetType.GetField("mobjThread", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(objForm)
+                        objForm.Close()
+                        objForm.Dispose()
+                        Do While objThread.IsAlive
+                            System.Windows.Forms.Application.DoEvents()
+                        Loop
+                        ' The search's end no longer reaches the window; in the program its message box
+                        ' over the disposed window ended the program.
+                        Assert.Equal("", objForm.lblSearchResults.Text)
+                    End Using
+                End Sub)
+
+            Assert.Empty(lstTitles)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ThisFolderOnlyListsNothingFromSubfolders()
         Using objFolder As New TestFolder
             Assert.Equal({"File changed.txt Diff ", "File gone.txt NoSource ", "File new.txt NoDest "}, FindDiffs(PrepareFolders(objFolder), False))
