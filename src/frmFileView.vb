@@ -474,9 +474,7 @@ Public Class frmFileView
 
     Private Sub frmFileView_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         ' A search still running is cancelled, and its events no longer reach the closed window.
-        If Not mobjSync Is Nothing Then
-            mobjSync.Cancel()
-        End If
+        Call btnCancel_Click(Me, EventArgs.Empty)
         mobjSync = Nothing
     End Sub
 

@@ -84,10 +84,21 @@ Public Class BackupTests
         End Using
     End Sub
 
-    Private Shared Sub ShowAndStart(ByVal objForm As frmProgress)
+    'Shows the window, starts its backup and returns once the first copy, that of a named pipe,
+    'has begun; the copy waits for ReleasePipe
+    Private Shared Sub StartAndWaitForTheCopy(ByVal objForm As frmProgress)
         objForm.Show()
         ' No window manager activates it here, so the test raises Activated, which starts the backup.
         objForm.GetType.GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(objForm, {EventArgs.Empty})
+        Do Until objForm.lblStatus.Text.StartsWith("Copying File")
+            System.Windows.Forms.Application.DoEvents()
+        Loop
+    End Sub
+
+    'A writer in the background: it waits for the copy, if the copy never started
+    Private Shared Sub ReleasePipe(ByVal strPipe As String)
+        Dim objWriter As New Threading.Thread(Sub() File.WriteAllText(strPipe, "")) With {.IsBackground = True}
+        objWriter.Start()
     End Sub
 
     <Fact>
@@ -106,14 +117,10 @@ Public Class BackupTests
             FormThread.Run(
                 Sub()
                     Using objForm As New frmProgress, objAnswer As IDisposable = FormThread.AnswerMessageBoxes(lstTitles)
-                        Call ShowAndStart(objForm)
-                        Do Until objForm.lblStatus.Text.StartsWith("Copying File")
-                            System.Windows.Forms.Application.DoEvents()
-                        Loop
+                        Call StartAndWaitForTheCopy(objForm)
                         objFolder.Write("src/sub/added1.txt", "1")
                         objFolder.Write("src/sub/added2.txt", "2")
-                        Dim objWriter As New Threading.Thread(Sub() File.WriteAllText(strPipe, "")) With {.IsBackground = True}
-                        objWriter.Start()
+                        Call ReleasePipe(strPipe)
                         Do Until objForm.IsDisposed
                             System.Windows.Forms.Application.DoEvents()
                         Loop
@@ -142,17 +149,12 @@ Public Class BackupTests
             FormThread.Run(
                 Sub()
                     Using objForm As New frmProgress, objAnswer As IDisposable = FormThread.AnswerMessageBoxes(lstTitles, "Yes")
-                        Call ShowAndStart(objForm)
                         Try
-                            Do Until objForm.lblStatus.Text.StartsWith("Copying File")
-                                System.Windows.Forms.Application.DoEvents()
-                            Loop
+                            Call StartAndWaitForTheCopy(objForm)
                             objForm.Close()
                             Assert.False(objForm.IsDisposed)
                         Finally
-                            ' A writer in the background: it waits for the copy, if the copy never started.
-                            Dim objWriter As New Threading.Thread(Sub() File.WriteAllText(strPipe, "")) With {.IsBackground = True}
-                            objWriter.Start()
+                            Call ReleasePipe(strPipe)
                         End Try
                         Do Until objForm.IsDisposed
                             System.Windows.Forms.Application.DoEvents()
