@@ -24,7 +24,7 @@ Public Class Synchronizer
     Public Event CopyFile(ByVal strFolder As String, ByVal strFile As String)
     Public Event DeleteFile(ByVal strFolder As String, ByVal strFile As String)
     Public Event ThreadDone(ByVal intFileCount As Integer, ByVal intFilesCopied As Integer, ByVal intErrors As Integer)
-    Public Event DiffFould(ByVal strType As String, ByVal strSourceFolder As String, ByVal strDestFolder As String, ByVal strFileName As String, ByVal strDiff As String)
+    Public Event DiffFound(ByVal strType As String, ByVal strSourceFolder As String, ByVal strDestFolder As String, ByVal strFileName As String, ByVal strDiff As String)
     Public Event DiffDone()
 
     Private mblnCancel As Boolean = False
@@ -149,15 +149,15 @@ Public Class Synchronizer
             strName = TrimBackTo(strItem, "\")
             If IsExcluded(ExcludedFiles, strSource, strName) Then Continue For
             If Not IO.File.Exists(strDest & "\" & strName) Then
-                Call Raise(Sub() RaiseEvent DiffFould("File", strSource, strDest, strName, "NoDest"))
+                Call Raise(Sub() RaiseEvent DiffFound("File", strSource, strDest, strName, "NoDest"))
             ElseIf FilesDiffer(strSource & "\" & strName, strDest & "\" & strName) Then
-                Call Raise(Sub() RaiseEvent DiffFould("File", strSource, strDest, strName, "Diff"))
+                Call Raise(Sub() RaiseEvent DiffFound("File", strSource, strDest, strName, "Diff"))
             End If
         Next
         If blnDestExists Then
             For Each strItem In IO.Directory.GetFiles(strDest)
                 strName = TrimBackTo(strItem, "\")
-                If Not (IO.File.Exists(strSource & "\" & strName) OrElse IsExcluded(ExcludedFiles, strSource, strName)) Then Call Raise(Sub() RaiseEvent DiffFould("File", strSource, strDest, strName, "NoSource"))
+                If Not (IO.File.Exists(strSource & "\" & strName) OrElse IsExcluded(ExcludedFiles, strSource, strName)) Then Call Raise(Sub() RaiseEvent DiffFound("File", strSource, strDest, strName, "NoSource"))
             Next
         End If
         If Not Recursive Then Exit Sub
@@ -169,13 +169,13 @@ Public Class Synchronizer
             If IO.Directory.Exists(strDest & "\" & strName) Then
                 Call DiffFolder(strSource & "\" & strName, strDest & "\" & strName)
             Else
-                Call Raise(Sub() RaiseEvent DiffFould("Folder", strSource & "\" & strName, strDest & "\" & strName, strName, "NoDest"))
+                Call Raise(Sub() RaiseEvent DiffFound("Folder", strSource & "\" & strName, strDest & "\" & strName, strName, "NoDest"))
             End If
         Next
         If blnDestExists Then
             For Each strItem In IO.Directory.GetDirectories(strDest)
                 strName = TrimBackTo(strItem, "\")
-                If Not (IO.Directory.Exists(strSource & "\" & strName) OrElse IsExcluded(ExcludedFolders, strSource, strName)) Then Call Raise(Sub() RaiseEvent DiffFould("Folder", strSource & "\" & strName, strDest & "\" & strName, strName, "NoSource"))
+                If Not (IO.Directory.Exists(strSource & "\" & strName) OrElse IsExcluded(ExcludedFolders, strSource, strName)) Then Call Raise(Sub() RaiseEvent DiffFound("Folder", strSource & "\" & strName, strDest & "\" & strName, strName, "NoSource"))
             Next
         End If
     End Sub

@@ -134,7 +134,7 @@ Public Class frmFileView
     ''' folder, 3 short code, 4 folder, 5 file name, 6 description. Changing the order or count
     ''' breaks them.
     ''' </summary>
-    Private Sub objSync_DiffFound(ByVal strType As String, ByVal strSourceFolder As String, ByVal strDestFolder As String, ByVal strFileName As String, ByVal strDiff As String) Handles mobjSync.DiffFould
+    Private Sub objSync_DiffFound(ByVal strType As String, ByVal strSourceFolder As String, ByVal strDestFolder As String, ByVal strFileName As String, ByVal strDiff As String) Handles mobjSync.DiffFound
         Dim objItem As ListViewItem
         objItem = New ListViewItem(strType)
         objItem.SubItems.Add(strSourceFolder)

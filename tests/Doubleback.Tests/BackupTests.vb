@@ -251,7 +251,7 @@ Public Class BackupTests
             Dim objSync As Synchronizer = objFolder.NewTask()
             Dim intRows As Integer = 0
             Dim blnDiffDone As Boolean = False
-            AddHandler objSync.DiffFould, Sub(strType, strSource, strDest, strFile, strDiff) intRows += 1
+            AddHandler objSync.DiffFound, Sub(strType, strSource, strDest, strFile, strDiff) intRows += 1
             AddHandler objSync.DiffDone, Sub() blnDiffDone = True
 
             objSync.Cancel()

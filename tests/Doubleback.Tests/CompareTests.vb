@@ -26,7 +26,7 @@ Public Class CompareTests
         Dim objSync As New Synchronizer
         objSync.CopySettingsFrom(objTask)
         objSync.Recursive = blnRecurse
-        AddHandler objSync.DiffFould, Sub(strType, strSource, strDest, strFile, strDiff) lstRows.Add(strType & " " & strFile & " " & strDiff & " " & strSource.Substring(objTask.SourceFolder.Length).Replace("\", "/"))
+        AddHandler objSync.DiffFound, Sub(strType, strSource, strDest, strFile, strDiff) lstRows.Add(strType & " " & strFile & " " & strDiff & " " & strSource.Substring(objTask.SourceFolder.Length).Replace("\", "/"))
         Dim objThread As New Threading.Thread(AddressOf objSync.FindDiffs)
         objThread.Start()
         objThread.Join()
