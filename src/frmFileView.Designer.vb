@@ -41,7 +41,7 @@ Partial Class frmFileView
         Me.ctrlBackupFolder = New System.Windows.Forms.ToolStripMenuItem()
         Me.ctrlRestoreFile = New System.Windows.Forms.ToolStripMenuItem()
         Me.ctrlRestoreFolder = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ctrlCompairFiles = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ctrlCompareFiles = New System.Windows.Forms.ToolStripMenuItem()
         Me.ctrlOpenSourceFile = New System.Windows.Forms.ToolStripMenuItem()
         Me.ctrlOpenDestinationFile = New System.Windows.Forms.ToolStripMenuItem()
         Me.ctrlFolderMenuStrip = New System.Windows.Forms.ContextMenuStrip(Me.components)
@@ -201,7 +201,7 @@ Partial Class frmFileView
         '
         'ctrlContextMenuStrip
         '
-        Me.ctrlContextMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ctrlBackupFile, Me.ctrlBackupFolder, Me.ctrlRestoreFile, Me.ctrlRestoreFolder, Me.ctrlCompairFiles, Me.ctrlOpenSourceFile, Me.ctrlOpenDestinationFile})
+        Me.ctrlContextMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ctrlBackupFile, Me.ctrlBackupFolder, Me.ctrlRestoreFile, Me.ctrlRestoreFolder, Me.ctrlCompareFiles, Me.ctrlOpenSourceFile, Me.ctrlOpenDestinationFile})
         Me.ctrlContextMenuStrip.Name = "ctrlContextMenuStrip"
         Me.ctrlContextMenuStrip.Size = New System.Drawing.Size(215, 158)
         '
@@ -241,11 +241,11 @@ Partial Class frmFileView
         Me.ctrlRestoreFolder.Text = "Restore Folder to Source"
         Me.ctrlRestoreFolder.ToolTipText = "Copy the selected folder from the destination folder to the source"
         '
-        'ctrlCompairFiles
+        'ctrlCompareFiles
         '
-        Me.ctrlCompairFiles.Name = "ctrlCompairFiles"
-        Me.ctrlCompairFiles.Size = New System.Drawing.Size(214, 22)
-        Me.ctrlCompairFiles.Text = "Compare Files"
+        Me.ctrlCompareFiles.Name = "ctrlCompareFiles"
+        Me.ctrlCompareFiles.Size = New System.Drawing.Size(214, 22)
+        Me.ctrlCompareFiles.Text = "Compare Files"
         '
         'ctrlOpenSourceFile
         '
@@ -345,7 +345,7 @@ Partial Class frmFileView
     Friend WithEvents ctrlBackupFolder As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ctrlRestoreFile As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ctrlRestoreFolder As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ctrlCompairFiles As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ctrlCompareFiles As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents imglstFolders As System.Windows.Forms.ImageList
     Friend WithEvents ctrlFolderMenuStrip As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents ctrlMenuExpand As System.Windows.Forms.ToolStripMenuItem

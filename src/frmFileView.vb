@@ -348,7 +348,7 @@ Public Class frmFileView
         End Try
     End Sub
 
-    Private Sub ctrlCompairFiles_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctrlCompairFiles.Click
+    Private Sub ctrlCompareFiles_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctrlCompareFiles.Click
         Dim objItem As ListViewItem
         Dim strSource As String
         Dim strDest As String
