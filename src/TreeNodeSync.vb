@@ -13,7 +13,7 @@ Public Class TreeNodeSync : Inherits TreeNode
     Public Sub FillSubFolders()
 
         'Delete all the current nodes in this tree control
-        nodes.Clear()
+        Nodes.Clear()
 
         Dim tnsChild As TreeNodeSync
         Dim strFolder As String
@@ -35,9 +35,9 @@ Public Class TreeNodeSync : Inherits TreeNode
             tnsChild.SelectedImageIndex = 3
             ' A placeholder child makes the expand sign show for folders with subfolders. It is
             ' cleared when this node's FillSubFolders runs.
-            If Directory.GetDirectories(tnsChild.SourcePath).length > 0 Then tnsChild.Nodes.Add("Dumby")
+            If Directory.GetDirectories(tnsChild.SourcePath).Length > 0 Then tnsChild.Nodes.Add("Dumby")
 
-            nodes.Add(tnsChild)
+            Nodes.Add(tnsChild)
 
         Next
 
